@@ -279,8 +279,9 @@ Public Class frmPassGen
     End Sub
 
     Private Sub chkLowercase_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles chkLowercase.CheckedChanged
-        ' Saves as soon as the binding has updated the setting, so the choice persists even
-        ' without a normal close.
+        ' This handler runs before the binding updates the setting, so it writes the new value
+        ' itself and saves, and the choice persists even without a normal close.
+        My.Settings.vLowercase = chkLowercase.Checked
         My.Settings.Save()
     End Sub
 
@@ -295,6 +296,7 @@ Public Class frmPassGen
     End Sub
 
     Private Sub chkRandomChars_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles chkRandomChars.CheckedChanged
+        My.Settings.vRandomChars = chkRandomChars.Checked
         My.Settings.Save()
     End Sub
 
