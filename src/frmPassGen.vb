@@ -79,9 +79,9 @@ Public Class frmPassGen
         ' current checkbox state.
         If My.Settings.vLowercase = True Then
             If My.Settings.vRandomChars = True Then
-                ' The loop stops only when count's decimal text matches the box text exactly, so
-                ' the box must hold a plain whole number such as "10".
-                Do Until count.ToString = txtLength.Text
+                ' The loop compares count with the box text read as a number, so "010" or " 10 "
+                ' also gives 10 characters.
+                Do While count < txtLength.Text
                     For temp4 = 1 To 1
                         ' The upper bound must equal the string's length: 26 letters plus 26
                         ' lowercase plus 31 symbols gives 83. Changing a character list means
@@ -93,7 +93,7 @@ Public Class frmPassGen
                     count += 1
                 Loop
             Else
-                Do Until count.ToString = txtLength.Text
+                Do While count < txtLength.Text
                     For temp3 = 1 To 1
                         myIndex3 = NextIndex(myRandom, 0, 52)
                         letter.Append(lettersList2.Substring(myIndex3, 1))
@@ -104,7 +104,7 @@ Public Class frmPassGen
             End If
         Else
             If My.Settings.vRandomChars = True Then
-                Do Until count.ToString = txtLength.Text
+                Do While count < txtLength.Text
                     For temp2 = 1 To 1
                         myIndex2 = NextIndex(myRandom, 0, 57)
                         letter.Append(lettersList3.Substring(myIndex2, 1))
@@ -113,7 +113,7 @@ Public Class frmPassGen
                     count += 1
                 Loop
             Else
-                Do Until count.ToString = txtLength.Text
+                Do While count < txtLength.Text
                     For temp = 1 To 1
                         myIndex = NextIndex(myRandom, 0, 26)
                         letter.Append(lettersList.Substring(myIndex, 1))
@@ -123,6 +123,7 @@ Public Class frmPassGen
                 Loop
             End If
         End If
+        myRandom.Dispose()
         
     End Sub
 
@@ -137,7 +138,7 @@ Public Class frmPassGen
         Dim myIndex, myIndex2, temp, temp2 As Integer
 
         If My.Settings.vRandomChars = True Then
-            Do Until count.ToString = txtLength.Text
+            Do While count < txtLength.Text
                 For temp2 = 1 To 1
                     ' 10 digits plus 31 symbols gives 41.
                     myIndex2 = NextIndex(myRandom, 0, 41)
@@ -147,7 +148,7 @@ Public Class frmPassGen
                 count += 1
             Loop
         Else
-            Do Until count.ToString = txtLength.Text
+            Do While count < txtLength.Text
                 For temp = 1 To 1
                     myIndex = NextIndex(myRandom, 0, 10)
                     letter.Append(numbersList.Substring(myIndex, 1))
@@ -156,6 +157,7 @@ Public Class frmPassGen
                 count += 1
             Loop
         End If
+        myRandom.Dispose()
 
     End Sub
 
@@ -173,7 +175,7 @@ Public Class frmPassGen
 
         If My.Settings.vLowercase = True Then
             If My.Settings.vRandomChars = True Then
-                Do Until count.ToString = txtLength.Text
+                Do While count < txtLength.Text
                     For temp4 = 1 To 1
                         ' 26 + 26 + 10 + 31 gives 93, and 67 and 62 and 36 below follow the same
                         ' count.
@@ -184,7 +186,7 @@ Public Class frmPassGen
                     count += 1
                 Loop
             Else
-                Do Until count.ToString = txtLength.Text
+                Do While count < txtLength.Text
                     For temp3 = 1 To 1
                         myIndex3 = NextIndex(myRandom, 0, 62)
                         letter.Append(bothList2.Substring(myIndex3, 1))
@@ -195,7 +197,7 @@ Public Class frmPassGen
             End If
         Else
             If My.Settings.vRandomChars = True Then
-                Do Until count.ToString = txtLength.Text
+                Do While count < txtLength.Text
                     For temp2 = 1 To 1
                         myIndex2 = NextIndex(myRandom, 0, 67)
                         letter.Append(bothList3.Substring(myIndex2, 1))
@@ -204,7 +206,7 @@ Public Class frmPassGen
                     count += 1
                 Loop
             Else
-                Do Until count.ToString = txtLength.Text
+                Do While count < txtLength.Text
                     For temp = 1 To 1
                         myIndex = NextIndex(myRandom, 0, 36)
                         letter.Append(bothList.Substring(myIndex, 1))
@@ -214,6 +216,7 @@ Public Class frmPassGen
                 Loop
             End If
         End If
+        myRandom.Dispose()
         
 
     End Sub
@@ -222,21 +225,20 @@ Public Class frmPassGen
         txtPass.Text = ""
 
         If cmbType.SelectedIndex = 0 Then
-            ' This compares the text as a number, so the box must hold numeric text before any of
-            ' these checks run.
-            If txtLength.Text < 1 Then
+            ' Text that is not a number is reported before it is compared as a number.
+            If Not IsNumeric(txtLength.Text) OrElse txtLength.Text < 1 Then
                 MsgBox("Your length has to be non-zero.", MsgBoxStyle.OkOnly, "Error")
             ElseIf txtLength.Text > 1000 Then
                 MsgBox("There is a 1000 character limit.", MsgBoxStyle.OkOnly, "Error")
-                ' Rewrites the box as "1000" before generating, so the loop's text comparison ends
-                ' at 1000 characters.
+                ' Rewrites the box as "1000" before generating, so the loop ends at 1000
+                ' characters.
                 txtLength.Text = "1000"
                 genLetters()
             Else
                 genLetters()
             End If
         ElseIf cmbType.SelectedIndex = 1 Then
-            If txtLength.Text < 1 Then
+            If Not IsNumeric(txtLength.Text) OrElse txtLength.Text < 1 Then
                 MsgBox("Your length has to be non-zero.", MsgBoxStyle.OkOnly, "Error")
             ElseIf txtLength.Text > 1000 Then
                 MsgBox("There is a 1000 character limit.", MsgBoxStyle.OkOnly, "Error")
@@ -246,7 +248,7 @@ Public Class frmPassGen
                 genNumbers()
             End If
         ElseIf cmbType.SelectedIndex = 2 Then
-            If txtLength.Text < 1 Then
+            If Not IsNumeric(txtLength.Text) OrElse txtLength.Text < 1 Then
                 MsgBox("Your length has to be non-zero.", MsgBoxStyle.OkOnly, "Error")
             ElseIf txtLength.Text > 1000 Then
                 MsgBox("There is a 1000 character limit.", MsgBoxStyle.OkOnly, "Error")
@@ -257,7 +259,7 @@ Public Class frmPassGen
             End If
         End If
 
-        statLbl1.Text = "Password generated."
+        If txtPass.Text <> "" Then statLbl1.Text = "Password generated."
 
     End Sub
 

@@ -133,12 +133,22 @@ Public Class frmPassGenTests
         Assert.True(form.IsDisposed)
     End Sub
 
-    <Fact()>
-    Public Sub LengthBelowOneShowsAnErrorAndMakesNothing()
+    <Theory()>
+    <InlineData("0")>
+    <InlineData("abc")>
+    Public Sub LengthBelowOneOrNotANumberShowsAnErrorAndMakesNothing(ByVal length As String)
         Using form As New frmPassGen
             form.Show()
-            Assert.Equal("Error", DialogCaption(Sub() Generate(form, "0")))
+            Assert.Equal("Error", DialogCaption(Sub() Generate(form, length)))
             Assert.Equal("", Find(Of TextBox)(form, "txtPass").Text)
+        End Using
+    End Sub
+
+    <Fact()>
+    Public Sub LengthWithALeadingZeroMakesThatMany()
+        Using form As New frmPassGen
+            form.Show()
+            Assert.Equal(10, Generate(form, "010").Length)
         End Using
     End Sub
 
